@@ -22,7 +22,7 @@ Public Class ufrmMatbuyTests
         frm.Close()
     End Sub
 
-    '下一个模态窗口(MsgBox 或 ufrmShowtip)出现时交给 handler 回答
+    '下一个模态窗口(MsgBox 或 ufrmShowtip)出现时交给 handler 回答; 未预料的窗口直接关闭
     Private Sub Answer(ByVal handler As Action(Of Form))
         pending = handler
     End Sub
