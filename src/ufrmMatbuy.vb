@@ -46,7 +46,7 @@ Public Class ufrmMatbuy
         End While
     End Sub
 
-    Private Sub ufrmSX_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub ufrmMatbuy_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         showCursor(Me)
         tvData.Nodes.Clear()
         ReadNode(tvData.Nodes, 0, "vclasses", "")
