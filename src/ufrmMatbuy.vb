@@ -7,7 +7,7 @@ Public Class ufrmMatbuy
     End Sub
     Private Sub delRepInfo(ByVal strBH As String, ByVal strEmpno As String)
         If strEmpno.Trim <> "" Then
-            Dim strSql As String = "delete from tbsysplanyh where (gh=" + AddYh(strEmpno, 3) + ") and (bh=" + strBH.ToString.Trim + ")"
+            Dim strSql As String = "delete from tbsysplanyh where (gh=" + AddYh(strEmpno, 3) + ") and (bh=" + strBH.Trim + ")"
             ExecSQL(strSql, False, Nothing, True, Nothing)
         Else
             MsgBox(readValue("不可知错误", ShowTyp))
